@@ -63,6 +63,7 @@ Public Class Form1
         ' Order matters: both XML documents must be loaded before the combo selection reads them.
         FormInit()                              ' Set form to previous state
         LoadFilterXML()                         ' Load filters into xmlDoc
+        If strMsgBoxAction = "FiltersXmlNotFound" Then Exit Sub ' Its panel closes SpotDog
         LoadDogSpotXML()                        ' Load dogspot filters into xmlDoc_sd
         SetCmbDogSpotFilters()                  ' Set Spotnet-filters in combo-boxes
     End Sub
@@ -189,9 +190,9 @@ Public Class Form1
         If IconLocation = "" Then               ' No iconlocation
             Me.btnIcon.BackgroundImage = Nothing
         Else
-            ' A path without a drive part is treated as relative to FileLocation. The stored value
-            ' is expected to begin with "\".
-            If Not (IconLocation.Contains(":\")) Then IconLocation = FileLocation & IconLocation    ' Add the folder if iconlocation is relative
+            ' A path without a drive part that is not an existing file is treated as relative to
+            ' FileLocation. The stored value is expected to begin with "\".
+            If Not (IconLocation.Contains(":\") Or System.IO.File.Exists(IconLocation)) Then IconLocation = FileLocation & IconLocation    ' Add the folder if iconlocation is relative
             If System.IO.File.Exists(IconLocation) Then                                             ' Set icon if iconlocation exists
                 If UCase(IconLocation).EndsWith(".ICO") Then                                        ' use Icon if file is ico
                     Dim ico As Icon = New Icon(IconLocation)

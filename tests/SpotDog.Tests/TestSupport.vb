@@ -69,6 +69,23 @@ Public MustInherit Class TestSupport
         control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {args})
     End Sub
 
+    ' Runs action while a timer hands the modal window that it opens to answer.
+    Protected Shared Function Answering(action As Action, answer As Action(Of Form)) As Form
+        Dim opened As Form = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       opened = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                                       If opened IsNot Nothing Then
+                                           timer.Stop()
+                                           answer(opened)
+                                       End If
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return opened
+    End Function
+
     ' The grid's rows as "title|filter|note", in the order shown.
     Protected Shared Function Rows(form As Global.SpotDog.Form1) As String()
         Return form.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value))).ToArray()
