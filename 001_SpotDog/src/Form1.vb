@@ -428,7 +428,7 @@ Public Class Form1
                 DataGridView1(2, DataGridView1.RowCount - 1).Value = Trim(txtNote.Text)
             Else : DataGridView1(2, DataGridView1.RowCount - 1).Value = Trim(txtNote.Text) & " (Top)"
                 ' Bold marks the priority title in the grid.
-                DataGridView1.CurrentRow.DefaultCellStyle.Font = New Font("Segoe UI", 10, FontStyle.Bold)
+                DataGridView1.Rows(DataGridView1.RowCount - 1).DefaultCellStyle.Font = New Font("Segoe UI", 10, FontStyle.Bold)
             End If
             txtTitle.Text = ""
             txtFilter.Text = ""

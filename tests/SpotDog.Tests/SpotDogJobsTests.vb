@@ -33,6 +33,112 @@ Public Class SpotDogJobsTests
     End Sub
 
     <Fact>
+    Public Sub NoSpotDogFilterShowsTheWarningMessageBox()
+        Dim form As Global.SpotDog.Form1 = Nothing
+        Dim box = Answering(Sub() form = StartSpotDog(filters:="<Filters><Filter Name=""Music""><![CDATA[(Cat = 2)]]></Filter></Filters>"), Sub(f) f.Close())
+        Assert.Equal("Warning", box.Text)
+        Assert.Empty(form.cmbSpotDogFilters.Items)
+    End Sub
+
+    <Fact>
+    Public Sub SelectingAFilterShowsItsRowsCountNewSpotsAndIcon()
+        Dim filters = FiltersXml.Replace("<Filter Name=""SD_Movies"">", "<Filter Name=""SD_Movies"" Image=""\movie.ico"">").Replace("(Cat = 0", "(id>[SN:NEW] AND Cat = 0")
+        WriteIcon(FilePath("movie.ico"))
+        Dim form = StartSpotDog(filters)
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        Assert.Equal({"Alien|Alien|Scary (Top)", "Heat|Heat&Disable|"}, Rows(form))
+        Assert.True(form.DataGridView1.Rows(0).DefaultCellStyle.Font.Bold)
+        Assert.Equal(Color.Silver, form.DataGridView1.Rows(1).DefaultCellStyle.ForeColor)
+        Assert.Equal("Number of items: 2", form.lblNrOfItems.Text)
+        Assert.True(form.chkNewSpots.Checked)
+        Assert.NotNull(form.btnIcon.BackgroundImage)
+    End Sub
+
+    <Fact>
+    Public Sub AddTitleByButtonOrEnterLinkedToTheFilterText()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.txtTitle.Text = "Ghost"
+        form.chkPrio.Checked = True
+        form.btnAddTitle.PerformClick()
+        Raise(form.lblEqual, "OnClick", EventArgs.Empty)
+        form.txtTitle.Text = "Brazil"
+        form.txtFilter.Text = "Brazil 1985"
+        Raise(form.txtFilter, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal({"Alien|Alien|Scary (Top)", "Brazil|Brazil 1985|", "Ghost|Ghost| (Top)", "Heat|Heat&Disable|"}, Rows(form))
+        Assert.True(form.DataGridView1.Rows(2).DefaultCellStyle.Font.Bold)
+        Assert.Null(form.DataGridView1.Rows(1).DefaultCellStyle.Font)
+        Assert.True(form.btnSave.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub EditTitleByButtonOrDoubleClick()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnEdit.PerformClick()
+        Assert.Equal("Alien", form.txtTitle.Text)
+        Assert.True(form.chkPrio.Checked)
+        form.txtTitle.Text = "Aliens"
+        form.btnEdit.PerformClick()
+        form.DataGridView1.CurrentCell = form.DataGridView1(0, 1)
+        Raise(form.DataGridView1, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+        Assert.Equal("Done", form.btnEdit.Text)
+        form.txtNote.Text = "seen"
+        form.btnEdit.PerformClick()
+        Assert.Equal({"Aliens|Aliens|Scary (Top)", "Heat|Heat&Disable|seen"}, Rows(form))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteTitleAfterConfirmation()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnDelTitle.PerformClick()
+        Assert.Equal("Delete the selected title?", form.lblMsgBoxMsg.Text)
+        form.btnMsgBoxLeft.PerformClick()
+        Assert.Equal({"Heat|Heat&Disable|"}, Rows(form))
+        Assert.Equal("Number of items: 1", form.lblNrOfItems.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadedTogglesDisable()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnEnableDisable.PerformClick()
+        Assert.Equal("Alien&Disable", form.DataGridView1(1, 0).Value)
+        form.DataGridView1.CurrentCell = form.DataGridView1(0, 1)
+        form.btnEnableDisable.PerformClick()
+        Assert.Equal("Heat", form.DataGridView1(1, 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheTitleClauseAndTheTitlesAndNotes()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.txtTitle.Text = "Ghost"
+        form.txtNote.Text = "new"
+        form.btnAddTitle.PerformClick()
+        form.btnSave.PerformClick()
+        Assert.Contains("<![CDATA[(Cat = 0 AND ((Title LIKE '%Alien%') OR (Title LIKE '%Ghost%') OR (Title LIKE '%Heat%' AND Title LIKE '%Disable%')))]]>", ReadFile("filters.xml"))
+        Assert.Contains("<Titles Name=""SD_Movies"">¦Alien¦Ghost¦Heat</Titles>", ReadFile("SpotDog.xml"))
+        Assert.Contains("<Notes Name=""SD_Movies"">¦Scary (Top)¦new¦</Notes>", ReadFile("SpotDog.xml"))
+        Assert.False(form.btnSave.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub NewSpotsBoxAddsAndRemovesTheTerm()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Series"
+        form.chkNewSpots.Checked = True
+        Raise(form.chkNewSpots, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        form.btnSave.PerformClick()
+        Assert.Contains("<![CDATA[(id>[SN:NEW] AND Cat = 1)]]>", ReadFile("filters.xml"))
+        form.chkNewSpots.Checked = False
+        Raise(form.chkNewSpots, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        form.btnSave.PerformClick()
+        Assert.Contains("<![CDATA[(Cat = 1)]]>", ReadFile("filters.xml"))
+    End Sub
+
+    <Fact>
     Public Sub IconPickedShowsAndIsSavedAndRightClickRemovesIt()
         Dim form = StartSpotDog()
         form.cmbSpotDogFilters.Text = "SD_Movies"
@@ -68,10 +174,128 @@ Public Class SpotDogJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CopyModeSavesTheShownRowsIntoAnotherFilter()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.chkCopyMode.Checked = True
+        form.cmbSpotDogFilters.Text = "SD_Series"
+        Assert.False(form.pnlMsgBox.Visible)
+        form.btnSave.PerformClick()
+        Assert.Contains("<![CDATA[(Cat = 1 AND ((Title LIKE '%Alien%') OR (Title LIKE '%Heat%' AND Title LIKE '%Disable%')))]]>", ReadFile("filters.xml"))
+        Assert.Contains("<Titles Name=""SD_Series"">¦Alien¦Heat</Titles>", ReadFile("SpotDog.xml"))
+    End Sub
+
+    <Fact>
+    Public Sub RenameFilter()
+        Dim form = StartSpotDog()
+        form.btnRenameFilter.PerformClick()
+        form.cmbOtherFilters.Text = "Music"
+        Assert.Equal("SD_Music", form.txtRenSpotnetFilter.Text)
+        form.btnApplyRename.PerformClick()
+        Assert.Contains("<Filter Name=""SD_Music"">", ReadFile("filters.xml"))
+        Assert.Contains("SD_Music", form.cmbSpotDogFilters.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub FindHidesRowsNotMatching()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnFindTitles.PerformClick()
+        form.txtFindTitles.Text = "scary"
+        Assert.True(form.DataGridView1.Rows(0).Visible)
+        Assert.False(form.DataGridView1.Rows(1).Visible)
+    End Sub
+
+    <Fact>
+    Public Sub BackupAndRestore()
+        Dim form = StartSpotDog()
+        form.btnBackup.PerformClick()
+        Assert.Equal("Last backup: none found", form.lblBackupResult.Text)
+        form.btnMakeBackup.PerformClick()
+        Assert.Equal(ReadFile("filters.xml"), ReadFile("filters.bak"))
+        Assert.Equal(ReadFile("SpotDog.xml"), ReadFile("SpotDog.bak"))
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnDelTitle.PerformClick()
+        form.btnMsgBoxLeft.PerformClick()
+        form.btnSave.PerformClick()
+        form.btnRestoreBackup.PerformClick()
+        Assert.Equal("Backup loaded.", form.lblBackupResult.Text)
+        Assert.Equal(ReadFile("filters.bak"), ReadFile("filters.xml"))
+        Assert.Equal(2, form.DataGridView1.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub EditXmlStartsTheEditorAndAsksToReload()
+        Dim form = StartSpotDog()
+        form.btnXML.PerformClick()
+        Assert.Equal("Reload ""filters.xml""?", form.lblMsgBoxMsg.Text)
+        Dim editor As Process = Nothing
+        For i = 1 To 50
+            editor = Process.GetProcesses().FirstOrDefault(Function(p) CommandLine(p).Contains("SpotDogXMLEditor.exe"))
+            If editor IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.NotNull(editor)
+        editor.Kill()
+        WriteFile("filters.xml", FiltersXml.Replace("SD_Series", "SD_Shows"))
+        form.btnMsgBoxLeft.PerformClick()
+        Assert.Contains("SD_Shows", form.cmbSpotDogFilters.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub EditXmlWarnsWhenTheEditorIsMissing()
+        Dim editor = Path.Combine(Application.StartupPath, "SpotDogXMLEditor.exe")
+        File.Move(editor, editor & ".away")
+        Try
+            Dim form = StartSpotDog()
+            form.btnXML.PerformClick()
+            Assert.EndsWith("SpotDogXMLEditor.exe"" not found!", form.lblMsgBoxMsg.Text)
+        Finally
+            File.Move(editor & ".away", editor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutPanelAndAlwaysOnTop()
+        Dim form = StartSpotDog()
+        form.btnAbout.PerformClick()
+        Assert.Equal("  About.", form.lblMsgBox.Text)
+        form.btnMsgBoxMid.PerformClick()
+        Assert.False(form.pnlMsgBox.Visible)
+        form.chkAllwaysOnTop.Checked = True
+        Assert.True(form.TopMost)
+    End Sub
+
+    <Fact>
+    Public Sub UnsavedChangesWarnOnLeavingTheFilterAndAskOnClosing()
+        Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        Raise(form.cmbSpotDogFilters, "OnGotFocus", EventArgs.Empty)
+        form.btnEnableDisable.PerformClick()
+        Raise(form.cmbSpotDogFilters, "OnGotFocus", EventArgs.Empty)
+        Assert.Equal("Current filter not saved!", form.lblMsgBoxMsg.Text)
+        form.btnMsgBoxMid.PerformClick()
+        form.Close()
+        Assert.False(form.IsDisposed)
+        Assert.Equal("Exit without saving?", form.lblMsgBoxMsg.Text)
+        form.btnMsgBoxLeft.PerformClick()
+        Assert.True(form.IsDisposed)
+    End Sub
+
     ' Writes a blank icon file, the window's own.
     Private Shared Sub WriteIcon(file As String)
         Using stream = IO.File.Create(file)
             Call New Global.SpotDog.Form1().Icon.Save(stream)
         End Using
     End Sub
+
+    ' A process's command line, read from Linux's /proc.
+    Private Shared Function CommandLine(process As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & process.Id & "/cmdline")
+        Catch ex As IOException
+            Return ""
+        End Try
+    End Function
 End Class
