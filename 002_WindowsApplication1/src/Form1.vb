@@ -360,8 +360,8 @@ Public Class Form1
     Private Sub btnStripSpaces_Click(sender As System.Object, e As System.EventArgs) Handles btnStripSpaces.Click
         If Not Trim(rtf_XMLEdit.Text) = "" Then
             SetRtf(StripSpaces(rtf_XMLEdit.Text))
-            ' Joins the tag breaks SetRtf made and restores the indent before storing the entry.
-            lbox_Filters.Items.Item(lbox_Filters.SelectedIndex) = "  " + rtf_XMLEdit.Text.Replace(">" & Chr(10) & "<", "><")
+            ' Drops the line breaks SetRtf made and restores the indent before storing the entry.
+            lbox_Filters.Items.Item(lbox_Filters.SelectedIndex) = "  " + rtf_XMLEdit.Text.Replace(Chr(10), "")
             btnSave.Enabled = True
         End If
     End Sub

@@ -64,6 +64,23 @@ Public MustInherit Class TestSupport
         Return Start(Of Global.SpotDog.Form1)()
     End Function
 
+    ' Starts 002's editor on the given filters.xml and the sample SpotDog.xml.
+    Protected Function StartEditor(Optional filters As String = FiltersXml) As Global.WindowsApplication1.Form1
+        WriteFile("filters.xml", filters)
+        WriteFile("SpotDog.xml", SpotDogXml)
+        Return Start(Of Global.WindowsApplication1.Form1)()
+    End Function
+
+    ' Selects a line of the editor's list with the keyboard.
+    Protected Shared Sub SelectLine(form As Global.WindowsApplication1.Form1, index As Integer)
+        form.lbox_Filters.SelectedIndex = index
+        Raise(form.lbox_Filters, "OnKeyUp", New KeyEventArgs(Keys.Down))
+    End Sub
+
+    Protected Shared Function Lines(form As Global.WindowsApplication1.Form1) As String()
+        Return form.lbox_Filters.Items.Cast(Of String).ToArray()
+    End Function
+
     ' Raises a control's event through its protected On... method, as the window system does.
     Protected Shared Sub Raise(control As Control, method As String, args As EventArgs)
         control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {args})
