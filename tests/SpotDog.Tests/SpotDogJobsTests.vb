@@ -285,8 +285,8 @@ Public Class SpotDogJobsTests
 
     ' Writes a blank icon file, the window's own.
     Private Shared Sub WriteIcon(file As String)
-        Using stream = IO.File.Create(file)
-            Call New Global.SpotDog.Form1().Icon.Save(stream)
+        Using stream = IO.File.Create(file), form As New Global.SpotDog.Form1
+            form.Icon.Save(stream)
         End Using
     End Sub
 
