@@ -187,6 +187,7 @@ Public Class Form1
 
     ' Set the icon from iconlocation
     Private Sub SetIcon()
+        If Me.btnIcon.BackgroundImage IsNot Nothing Then Me.btnIcon.BackgroundImage.Dispose() ' Releases the file of a loaded image
         If IconLocation = "" Then               ' No iconlocation
             Me.btnIcon.BackgroundImage = Nothing
         Else
@@ -227,7 +228,7 @@ Public Class Form1
         If Not xmlTitlesNameElement Is Nothing Then
             strSpotDogTitles = xmlTitlesNameElement.InnerXml
         Else                                             ' get or make title element
-            Dim strTitlesOuterXml As String = "<Titles Name=""" & cmbSpotDogFilters.Text & """></Titles>"
+            Dim strTitlesOuterXml As String = "<Titles Name=""" & System.Security.SecurityElement.Escape(cmbSpotDogFilters.Text) & """></Titles>"
             ' The fragment only carries the new element into the document. The element is selected
             ' again afterwards to get a reference inside xmlDoc_sd.
             xmlSpotDogFrag = xmlDoc_sd.CreateDocumentFragment
@@ -243,7 +244,7 @@ Public Class Form1
         If Not xmlNotesNameElement Is Nothing Then       ' get or make note element
             strSpotDogNotes = xmlNotesNameElement.InnerXml
         Else
-            Dim strNotesOuterXml As String = "<Notes Name=""" & cmbSpotDogFilters.Text & """></Notes>"
+            Dim strNotesOuterXml As String = "<Notes Name=""" & System.Security.SecurityElement.Escape(cmbSpotDogFilters.Text) & """></Notes>"
             xmlSpotDogFrag = xmlDoc_sd.CreateDocumentFragment
             xmlSpotDogFrag.InnerXml = strNotesOuterXml
             xmlDoc_sd.DocumentElement.AppendChild(xmlSpotDogFrag)
@@ -275,7 +276,8 @@ Public Class Form1
         ' SpotnetFilterArray(1) exists of several strings which are the filtered titles.
         ' These are split up and copied again into SpotnetFilterArray(1), so that every title-filter has a separate cell in the array.
         ' When adding or deleting titles then SpotnetFilterArray(1) gets created again from scratch.
-        If strSpotnetFilter.Contains("Title LIKE") Then
+        ' A title condition in any other form stays in part 0, like the rest of the filter.
+        If strSpotnetFilter.Contains(" AND ((Title LIKE '%") Then
             ' Example: "<![CDATA[(x AND ((Title LIKE '%a%') OR (Title LIKE '%b%')))]]>" splits
             ' into "<![CDATA[(x", " AND ((Title LIKE '%a%') OR (Title LIKE '%b%'))" and ")]]>".
             ' The closing bracket of the outer group goes to part 2.
@@ -786,17 +788,18 @@ Public Class Form1
             strMsgBoxAction = "RenSpotnetFilter"
             ShowMsgBox()
         Else                                                                                'Filtername can be changed
-            xmlFilterNameElement = xmlDoc.SelectSingleNode("//Filter[@Name='" & cmbOtherFilters.Text & "']")    'Update Spotnet filter xml-file
-            xmlFilterNameElement.SetAttribute("Name", tmpNewName)
+            ' Elements of their own: the fields keep pointing at the shown filter, which Save writes.
+            Dim xmlRenFilterElement As XmlElement = xmlDoc.SelectSingleNode("//Filter[@Name='" & cmbOtherFilters.Text & "']")    'Update Spotnet filter xml-file
+            xmlRenFilterElement.SetAttribute("Name", tmpNewName)
             ' Titles and Notes are renamed together with the filter, because they are found by
             ' name.
-            xmlTitlesNameElement = xmlDoc_sd.SelectSingleNode("//Titles[@Name='" & cmbOtherFilters.Text & "']")  'Update title-filter xml-file ("SpotDog.xml")
-            If Not xmlTitlesNameElement Is Nothing Then xmlTitlesNameElement.SetAttribute("Name", tmpNewName)
-            xmlNotesNameElement = xmlDoc_sd.SelectSingleNode("//Notes[@Name='" & cmbOtherFilters.Text & "']")    'Update note-filter xml-file ("SpotDog.xml")
-            If Not xmlNotesNameElement Is Nothing Then xmlNotesNameElement.SetAttribute("Name", tmpNewName)
+            Dim xmlRenTitlesElement As XmlElement = xmlDoc_sd.SelectSingleNode("//Titles[@Name='" & cmbOtherFilters.Text & "']")  'Update title-filter xml-file ("SpotDog.xml")
+            If Not xmlRenTitlesElement Is Nothing Then xmlRenTitlesElement.SetAttribute("Name", tmpNewName)
+            Dim xmlRenNotesElement As XmlElement = xmlDoc_sd.SelectSingleNode("//Notes[@Name='" & cmbOtherFilters.Text & "']")    'Update note-filter xml-file ("SpotDog.xml")
+            If Not xmlRenNotesElement Is Nothing Then xmlRenNotesElement.SetAttribute("Name", tmpNewName)
             xmlDoc.Save(FileLocation & FileName)                                                                 'Save Spotnet-filters
             ' SpotDog.xml is only written when it actually held entries for this filter.
-            If Not xmlTitlesNameElement Is Nothing Or Not xmlNotesNameElement Is Nothing Then xmlDoc_sd.Save(FileLocation & FileName_sd)   'Save title-filters ("SpotDog.xml")
+            If Not xmlRenTitlesElement Is Nothing Or Not xmlRenNotesElement Is Nothing Then xmlDoc_sd.Save(FileLocation & FileName_sd)   'Save title-filters ("SpotDog.xml")
             blnFilterNameChanged = False
             ' The combos are rebuilt so a new "SD_" name shows up among the SpotDog filters.
             SetCmbDogSpotFilters()
@@ -1058,12 +1061,12 @@ Public Class Form1
     Private Sub IMDBToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IMDBToolStripMenuItem.Click
         ' With an empty working folder and a URL as file name, the shell opens the URL in the
         ' default browser.
-        StartProcess("", "http://www.imdb.com/find?s=all&q=" & DataGridView1(0, DataGridView1.CurrentRow.Index).Value, "")
+        StartProcess("", "http://www.imdb.com/find?s=all&q=" & Uri.EscapeDataString(DataGridView1(0, DataGridView1.CurrentRow.Index).Value), "")
     End Sub
 
     ' Search MovieMeter
     Private Sub MovieMeterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MovieMeterToolStripMenuItem.Click
-        StartProcess("", "http://www.moviemeter.nl/film/search/" & DataGridView1(0, DataGridView1.CurrentRow.Index).Value, "")
+        StartProcess("", "http://www.moviemeter.nl/film/search/" & Uri.EscapeDataString(DataGridView1(0, DataGridView1.CurrentRow.Index).Value), "")
     End Sub
 
     ' Meuse rightclick uon row

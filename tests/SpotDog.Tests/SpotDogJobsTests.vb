@@ -52,6 +52,10 @@ Public Class SpotDogJobsTests
         Assert.Equal("Number of items: 2", form.lblNrOfItems.Text)
         Assert.True(form.chkNewSpots.Checked)
         Assert.NotNull(form.btnIcon.BackgroundImage)
+        ' A title condition in another form, as the line editor may write it, stays in the filter.
+        Dim other = StartSpotDog(FiltersXml.Replace("<![CDATA[Cat = 1]]>", "<![CDATA[(Cat = 1 AND Title LIKE '%Lost%')]]>"))
+        other.cmbSpotDogFilters.Text = "SD_Series"
+        Assert.Equal(0, other.DataGridView1.RowCount)
     End Sub
 
     <Fact>
@@ -189,12 +193,18 @@ Public Class SpotDogJobsTests
     <Fact>
     Public Sub RenameFilter()
         Dim form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
         form.btnRenameFilter.PerformClick()
         form.cmbOtherFilters.Text = "Music"
         Assert.Equal("SD_Music", form.txtRenSpotnetFilter.Text)
         form.btnApplyRename.PerformClick()
         Assert.Contains("<Filter Name=""SD_Music"">", ReadFile("filters.xml"))
         Assert.Contains("SD_Music", form.cmbSpotDogFilters.Items.Cast(Of String))
+        ' The shown filter stays the one that Save writes.
+        form.btnEnableDisable.PerformClick()
+        form.btnSave.PerformClick()
+        Assert.Contains("<Filter Name=""SD_Music""><![CDATA[(Cat = 2)]]></Filter>", ReadFile("filters.xml"))
+        Assert.Contains("(Title LIKE '%Alien%' AND Title LIKE '%Disable%')", ReadFile("filters.xml"))
     End Sub
 
     <Fact>
