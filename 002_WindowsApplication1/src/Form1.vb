@@ -247,11 +247,13 @@ Public Class Form1
             SetRtf(rtf_XMLEdit.Text)
             rtf_XMLEdit.SelectionStart = intTempCaretPos
 
-            ' Needs a selected list item. Newlines added by SetRtf are stripped and the two-space
-            ' indent is put back before the entry goes into the list.
-            lbox_Filters.Items.Item(lbox_Filters.SelectedIndex) = "  " + rtf_XMLEdit.Text.Replace(Chr(10), "")
+            ' Only a selected list item takes the text. Newlines added by SetRtf are stripped and
+            ' the two-space indent is put back before the entry goes into the list.
+            If lbox_Filters.SelectedIndex >= 0 Then
+                lbox_Filters.Items.Item(lbox_Filters.SelectedIndex) = "  " + rtf_XMLEdit.Text.Replace(Chr(10), "")
+                btnSave.Enabled = True
+            End If
             strKeyChar = ""
-            btnSave.Enabled = True
         End If
 
     End Sub
@@ -358,7 +360,7 @@ Public Class Form1
     End Sub
 
     Private Sub btnStripSpaces_Click(sender As System.Object, e As System.EventArgs) Handles btnStripSpaces.Click
-        If Not Trim(rtf_XMLEdit.Text) = "" Then
+        If Not Trim(rtf_XMLEdit.Text) = "" And lbox_Filters.SelectedIndex >= 0 Then
             SetRtf(StripSpaces(rtf_XMLEdit.Text))
             ' Drops the line breaks SetRtf made and restores the indent before storing the entry.
             lbox_Filters.Items.Item(lbox_Filters.SelectedIndex) = "  " + rtf_XMLEdit.Text.Replace(Chr(10), "")
@@ -417,7 +419,8 @@ Public Class Form1
         If e.Data.GetDataPresent(DataFormats.Text) Then
             intIndex1 = CInt(e.Data.GetData(DataFormats.Text))
             intIndex2 = lbox_Filters.IndexFromPoint(lbox_Filters.PointToClient(New Point(e.X, e.Y)))
-            If intIndex2 <> -1 Then
+            ' As in MouseDown, the first and last lines stay in place.
+            If intIndex2 > 0 And intIndex2 < (lbox_Filters.Items.Count - 1) Then
                 objMove = lbox_Filters.Items.Item(intIndex1)
                 lbox_Filters.Items.Remove(objMove)
                 lbox_Filters.Items.Insert(intIndex2, objMove)

@@ -38,6 +38,13 @@ Public Class XmlEditorJobsTests
     <Fact>
     Public Sub TypingUpdatesTheSelectedLine()
         Dim form = StartEditor()
+        ' With no line selected the typing stays in the editor.
+        form.rtf_XMLEdit.Text = "7"
+        Raise(form.rtf_XMLEdit, "OnKeyPress", New KeyPressEventArgs("7"c))
+        Raise(form.rtf_XMLEdit, "OnKeyUp", New KeyEventArgs(Keys.D7))
+        form.btnStripSpaces.PerformClick()
+        Assert.Equal(FilterLines, Lines(form))
+        Assert.False(form.btnSave.Enabled)
         SelectLine(form, 2)
         form.rtf_XMLEdit.Select(form.rtf_XMLEdit.Text.IndexOf("1"), 1)
         form.rtf_XMLEdit.SelectedText = "7"
