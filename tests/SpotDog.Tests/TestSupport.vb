@@ -77,6 +77,12 @@ Public MustInherit Class TestSupport
         Raise(form.lbox_Filters, "OnKeyUp", New KeyEventArgs(Keys.Down))
     End Sub
 
+    ' Drops the line at index from onto the line at index onto, as a mouse drag of it ends.
+    Protected Shared Sub DropLine(form As Global.WindowsApplication1.Form1, from As Integer, onto As Integer)
+        Dim target = form.lbox_Filters.PointToScreen(form.lbox_Filters.GetItemRectangle(onto).Location + New Size(2, 2))
+        Raise(form.lbox_Filters, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.Text, from.ToString()), 0, target.X, target.Y, DragDropEffects.Move, DragDropEffects.Move))
+    End Sub
+
     Protected Shared Function Lines(form As Global.WindowsApplication1.Form1) As String()
         Return form.lbox_Filters.Items.Cast(Of String).ToArray()
     End Function

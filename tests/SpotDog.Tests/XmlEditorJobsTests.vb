@@ -67,8 +67,7 @@ Public Class XmlEditorJobsTests
         Assert.Equal("Number of items: 4", form.lblNrOfFilters.Text)
         form.btnRemove.PerformClick()
         Assert.Equal(FilterLines, Lines(form))
-        Dim target = form.lbox_Filters.PointToScreen(form.lbox_Filters.GetItemRectangle(3).Location + New Size(2, 2))
-        Raise(form.lbox_Filters, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "1"), 0, target.X, target.Y, DragDropEffects.Move, DragDropEffects.Move))
+        DropLine(form, 1, 3)
         Assert.Equal({FilterLines(0), FilterLines(2), FilterLines(3), FilterLines(1), FilterLines(4)}, Lines(form))
         Assert.True(form.btnSave.Enabled)
     End Sub

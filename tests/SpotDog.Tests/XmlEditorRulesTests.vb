@@ -40,10 +40,8 @@ Public Class XmlEditorRulesTests
         form.btnUp.PerformClick()
         form.lbox_Filters.SelectedIndex = 3
         form.btnDown.PerformClick()
-        For Each index In {0, 4}
-            Dim target = form.lbox_Filters.PointToScreen(form.lbox_Filters.GetItemRectangle(index).Location + New Size(2, 2))
-            Raise(form.lbox_Filters, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "2"), 0, target.X, target.Y, DragDropEffects.Move, DragDropEffects.Move))
-        Next
+        DropLine(form, 2, 0)
+        DropLine(form, 2, 4)
         Assert.Equal(loaded, Lines(form))
         Assert.False(form.btnSave.Enabled)
     End Sub
