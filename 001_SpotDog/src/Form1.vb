@@ -104,7 +104,7 @@ Public Class Form1
             ' cmbOtherFilters.
             If oXnSingle.Attributes("Name").Value.Contains("SD_") Or oXnSingle.Attributes("Name").Value = "SpotDog" Then
                 cmbSpotDogFilters.Items.Add(oXnSingle.Attributes("Name").Value)
-                cmbOtherFilters.Items.Add(oXnSingle.Attributes.GetNamedItem("Name").Value)
+                cmbOtherFilters.Items.Add(oXnSingle.Attributes("Name").Value)
             Else
                 cmbOtherFilters.Items.Add(oXnSingle.Attributes("Name").Value)
             End If
@@ -119,7 +119,7 @@ Public Class Form1
     End Sub
 
     ' If saved = False and blnWarning = True then warn user
-    Private Sub cmbDogspotFilters_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSpotDogFilters.GotFocus
+    Private Sub cmbSpotDogFilters_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSpotDogFilters.GotFocus
         ' blnFirstRun skips the focus the combo gets at startup. blnWarning limits the warning to
         ' once per selected filter.
         If Me.btnSave.Enabled And blnWarning = True And blnFirstRun = False Then
@@ -304,7 +304,6 @@ Public Class Form1
     ' Strip spaces from filter if not needed
     Private Function StripSpaces(ByVal parStr As String) As String
         Dim intLoc As Integer = 0
-        Dim intSpaceLoc As Integer = 0
         Dim strBegin As String
         Dim strEnd As String
         strBegin = "([<"
@@ -318,7 +317,7 @@ Public Class Form1
                 parStr = parStr.Remove(intLoc, 1)                                                   'keeps OR-filter together when a new title is added
                 intLoc = parStr.IndexOf(" ", intLoc)
             Else
-                intLoc = parStr.IndexOf(" ", (intLoc) + 1)
+                intLoc = parStr.IndexOf(" ", intLoc + 1)
             End If
         Loop
         Return parStr
@@ -377,10 +376,8 @@ Public Class Form1
         ' Delete old table and recreates the table
         ' ColCount(3) RowCount(itemCount-1)
         Dim IntRow As Integer
-        Dim IntColCount As Integer
-        IntColCount = 3
         DataGridView1.Rows.Clear()
-        DataGridView1.ColumnCount = IntColCount
+        DataGridView1.ColumnCount = 3
         ' One grid row per filter entry. Array index n is shown in row n - 1 because index 0 is
         ' empty.
         DataGridView1.RowCount = strSpotDogFilterArray.Count - 1
@@ -503,7 +500,7 @@ Public Class Form1
     End Sub
 
     ' Open delete-warning
-    Private Sub btnRemTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelTitle.Click
+    Private Sub btnDelTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelTitle.Click
         strMsgBoxAction = "DelTitle"
         ShowMsgBox()
     End Sub
@@ -524,7 +521,7 @@ Public Class Form1
     End Sub
 
     ' Save filter to file
-    Private Sub bntSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         CreateXMLStrings()
         ' Part 0 keeps everything before the title clause, including the new-spots term. Part 2
         ' keeps the closing bracket and CDATA end.
@@ -699,14 +696,13 @@ Public Class Form1
 
     ' User has selected new-spots checkbox
     Private Sub chkNewSpots_MouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkNewSpots.MouseClick
-        Dim AddSelected As Boolean = True
         Select Case chkNewSpots.Checked
             Case False
                 ' Only part 0 is edited. Adding relies on it starting with "<![CDATA[(".
                 ' MouseClick is used rather than CheckedChanged, so setting Checked when a filter
                 ' loads does not change the filter.
                 strSpotnetFilterArray(0) = strSpotnetFilterArray(0).Replace("id>[SN:NEW] AND ", "")
-            Case AddSelected
+            Case True
                 strSpotnetFilterArray(0) = strSpotnetFilterArray(0).Replace("<![CDATA[(", "<![CDATA[(id>[SN:NEW] AND ")
         End Select
         btnSave.Enabled = True
@@ -724,7 +720,7 @@ Public Class Form1
     End Sub
 
     ' If user has selected a file
-    Private Sub btnIcon_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnIcon.MouseDown
+    Private Sub btnIcon_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnIcon.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Me.IconLocation = OpenFileDialog1.FileName
@@ -815,7 +811,7 @@ Public Class Form1
     End Sub
 
     ' If find-titles or rename-filters have focus and user press key, set some key-exceptions
-    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRenSpotnetFilter.KeyPress, txtFindTitles.KeyPress
+    Private Sub txtRenSpotnetFilter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRenSpotnetFilter.KeyPress, txtFindTitles.KeyPress
         If e.KeyChar = Chr(60) Or e.KeyChar = Chr(62) Or e.KeyChar = Chr(39) Or e.KeyChar = Chr(34) Then e.KeyChar = Chr(0)  'Disable <,>,"," keys
     End Sub
 
@@ -828,7 +824,7 @@ Public Class Form1
     End Sub
 
     ' Move the form (mouse button pressed down)
-    Private Sub lblPassword_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblMsgBox.MouseMove
+    Private Sub lblMsgBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblMsgBox.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then                          'don't move if not left button
             Me.pnlMsgBox.Top = (pnlMsgBox.Top + (e.Y - intOrigY))
             Me.pnlMsgBox.Left = (pnlMsgBox.Left + (e.X - intOrigX))
@@ -837,7 +833,7 @@ Public Class Form1
     End Sub
 
     ' Keep form always visible
-    Private Sub lblPassword_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblMsgBox.MouseUp
+    Private Sub lblMsgBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblMsgBox.MouseUp
         ' Keeps the dragged panel within the same margins used for centring it.
         If Me.pnlMsgBox.Top < 0 Then Me.pnlMsgBox.Top = 0
         If Me.pnlMsgBox.Top > Me.Height - Me.pnlMsgBox.Height - 38 Then Me.pnlMsgBox.Top = Me.Height - Me.pnlMsgBox.Height - 38 'Set upperleft corner
@@ -1033,7 +1029,7 @@ Public Class Form1
     End Sub
 
     ' Toggle single title to enabled or disabled
-    Private Sub bntEnableDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnableDisable.Click
+    Private Sub btnEnableDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnableDisable.Click
         If Not DataGridView1(1, DataGridView1.CurrentRow.Index).Value.contains("&Disable") Then
             ' A disabled title is marked by the "&Disable" suffix. It is saved as an extra AND
             ' term that the title also has to match, and LoadTable shows such rows in silver.
