@@ -62,7 +62,6 @@ Public Class Form1
     End Sub
 
     Private Sub Populate_ListBox()
-        Dim i As Integer = 0
         lbox_Filters.Items.Clear()
 
         ' Lines are split on LF only, so an unedited item keeps the CR of a CRLF file and Save
@@ -72,7 +71,6 @@ Public Class Form1
             Else
                 lbox_Filters.Items.Add(Substring)
             End If
-            i += 1
         Next
         ' The first and last non-blank lines are taken as the file's enclosing lines, not entries,
         ' so the count is minus 2. The move, copy, remove and drag handlers keep those two lines
@@ -240,7 +238,6 @@ Public Class Form1
         ' Re-renders only after a printable key, Delete, Backspace or Ctrl. Other keys, such as
         ' arrows, leave the text as is.
         If (strKeyChar = "") And e.KeyCode <> Keys.Delete And e.KeyCode <> Keys.Back And e.KeyCode <> Keys.ControlKey Then
-            strKeyChar = strKeyChar
 
         Else
             intTempCaretPos = rtf_XMLEdit.SelectionStart
@@ -265,7 +262,6 @@ Public Class Form1
     ''' </summary>
     Private Function StripSpaces(parStr As String) As String
         Dim intPos As Integer = 0
-        Dim intSkip As Integer = 0
         Dim strBehindSpace As String
         Dim strInFrontSpace As String
 
@@ -290,7 +286,7 @@ Public Class Form1
         Return parStr
     End Function
 
-    Private Sub btnSave_Click_1(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
         Dim i As Integer = 0
         strFile = ""
         While i <= lbox_Filters.Items.Count - 1
@@ -303,7 +299,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub lbox_Filters_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles lbox_Filters.KeyUp
+    Private Sub lbox_Filters_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles lbox_Filters.KeyUp
         If lbox_Filters.SelectedIndex >= 0 Then
             SetRtf(lbox_Filters.Items.Item(lbox_Filters.SelectedIndex))
         End If
@@ -440,8 +436,8 @@ Public Class Form1
     Private Sub lblMsgBox_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lblMsgBox.MouseMove
         ' Check to see if the left Mouse Button is being pressed.
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Me.pnlMsgBox.Top = Convert.ToInt32(Me.pnlMsgBox.Top + (e.Y - intOrigY))
-            Me.pnlMsgBox.Left = Convert.ToInt32(Me.pnlMsgBox.Left + (e.X - intOrigX))
+            Me.pnlMsgBox.Top = Me.pnlMsgBox.Top + (e.Y - intOrigY)
+            Me.pnlMsgBox.Left = Me.pnlMsgBox.Left + (e.X - intOrigX)
             Me.pnlMsgBox.Refresh()
         End If
     End Sub
@@ -614,7 +610,7 @@ Public Class Form1
     ''' Warns when the file list gets focus with unsaved edits, since picking another file reloads
     ''' the list.
     ''' </summary>
-    Private Sub cmbDogspotFilters_GotFocus(sender As System.Object, e As System.EventArgs) Handles cmbXMLFiles.GotFocus
+    Private Sub cmbXMLFiles_GotFocus(sender As System.Object, e As System.EventArgs) Handles cmbXMLFiles.GotFocus
 
         If (btnSave.Enabled) Then
             If Not blnFirstRun Then
