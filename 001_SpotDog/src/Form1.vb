@@ -508,7 +508,11 @@ Public Class Form1
     ' Remove title from temporary variables
     Private Sub RemTitle()
         ' The row is removed from the grid only. The files change on Save.
-        DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
+        Dim row As DataGridViewRow = DataGridView1.CurrentRow
+        If row Is Nothing Then Exit Sub
+        ' When no other row is visible there is none to become current, so the current cell goes first.
+        If DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Visible) = 1 Then DataGridView1.CurrentCell = Nothing
+        DataGridView1.Rows.Remove(row)
         lblNrOfItems.Text = "Number of items: " & DataGridView1.RowCount
         If DataGridView1.RowCount < 1 Then
             btnIcon.Enabled = False

@@ -101,6 +101,17 @@ Public Class SpotDogJobsTests
         form.btnMsgBoxLeft.PerformClick()
         Assert.Equal({"Heat|Heat&Disable|"}, Rows(form))
         Assert.Equal("Number of items: 1", form.lblNrOfItems.Text)
+        ' The only row that a find leaves visible can be deleted, and another filter picked after.
+        form = StartSpotDog()
+        form.cmbSpotDogFilters.Text = "SD_Movies"
+        form.btnFindTitles.PerformClick()
+        form.txtFindTitles.Text = "heat"
+        form.DataGridView1.CurrentCell = form.DataGridView1(0, 1)
+        form.btnDelTitle.PerformClick()
+        form.btnMsgBoxLeft.PerformClick()
+        form.btnSave.PerformClick()
+        form.cmbSpotDogFilters.Text = "SD_Series"
+        Assert.Empty(Rows(form))
     End Sub
 
     <Fact>
